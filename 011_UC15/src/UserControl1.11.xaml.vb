@@ -1,0 +1,4 @@
+Partial Public Class UserControl1
+    Inherits System.Windows.Controls.UserControl
+
+End Class
