@@ -5,6 +5,11 @@ Imports System.Windows.Input
 Imports System.Windows.Media
 
 Public Class UserControl1
+    Dim jj_y_S, jj_y_D, jj_y_L, jj_MD, jj_DJ, jj_BZ, jj_f_L, jj_f_W, jj_f_H, JG_YG_d2, jj_tz_GC, jj_jg_GC, jj_zl_GC As Double
+    Dim jj_JG, jj_TZ, jj_ZL As String
+    Dim jj_BO As Boolean
+    Dim TBX1A2_CD As Integer
+    Dim Pi As Double = Math.PI
     Dim BO1A1_D2 As Boolean
 
     Private Sub TB_jj_y_S_SelectionChanged(sender As Object, e As RoutedEventArgs) Handles TB_jj_y_S.SelectionChanged
