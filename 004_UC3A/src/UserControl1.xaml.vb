@@ -147,7 +147,7 @@ Public Class UserControl1
         LB_GB5781_M.Content = "M10"
         LB_GB41_A.Content = "18.48"
         LB_GB41_C.Content = "16"
-        LB_GB41_H.Content = 9.45
+        LB_GB41_H.Content = 9.54
         LB_GB41_M.Content = "M10"
         LB_GB93_D.Content = "Ø15.4"
         LB_GB93_H.Content = 2.6
