@@ -582,6 +582,11 @@ Partial Public Class UserControl1
         TB1H.Foreground = New SolidColorBrush(Colors.Black)
         If BoUCQ Then
             Su1()  '文本发生改变时，可以输入新的内容。
+            If Bo_Ph Then
+                BoDM1dm2 = True
+                Su1()
+                BoDM1dm2 = False
+            End If
         End If
     End Sub
     '代码变化触发的动作
