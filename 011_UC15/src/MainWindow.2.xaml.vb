@@ -7,40 +7,6 @@ Partial Public Class UserControl1
     Inherits System.Windows.Controls.UserControl
 
     ''' <summary>
-    ''' Each slot n has a grid, a button BT_Zn, a label box TB_ZMn, a path box TB_ZLn with their
-    ''' captions, and an icon IM_ZDYn.
-    ''' </summary>
-    Friend WithEvents Gr_ZDY1 As System.Windows.Controls.Grid
-    Friend WithEvents BT_Z1 As System.Windows.Controls.Button
-    Friend WithEvents TB_ZM1 As System.Windows.Controls.TextBox
-    Friend WithEvents LB_ZM1 As System.Windows.Controls.Label
-    Friend WithEvents TB_ZL1 As System.Windows.Controls.TextBox
-    Friend WithEvents IM_ZDY1 As System.Windows.Controls.Image
-    Friend WithEvents LB_ZL1 As System.Windows.Controls.Label
-    Friend WithEvents Gr_ZDY1_Copy As System.Windows.Controls.Grid
-    Friend WithEvents BT_Z2 As System.Windows.Controls.Button
-    Friend WithEvents TB_ZM2 As System.Windows.Controls.TextBox
-    Friend WithEvents LB_ZM2 As System.Windows.Controls.Label
-    Friend WithEvents TB_ZL2 As System.Windows.Controls.TextBox
-    Friend WithEvents IM_ZDY2 As System.Windows.Controls.Image
-    Friend WithEvents LB_ZL2 As System.Windows.Controls.Label
-    Friend WithEvents Gr_ZDY1_Copy1 As System.Windows.Controls.Grid
-    Friend WithEvents BT_Z3 As System.Windows.Controls.Button
-    Friend WithEvents TB_ZM3 As System.Windows.Controls.TextBox
-    Friend WithEvents LB_ZM3 As System.Windows.Controls.Label
-    Friend WithEvents TB_ZL3 As System.Windows.Controls.TextBox
-    Friend WithEvents IM_ZDY3 As System.Windows.Controls.Image
-    Friend WithEvents LB_ZL3 As System.Windows.Controls.Label
-    Friend WithEvents Gr_ZDY1_Copy2 As System.Windows.Controls.Grid
-    Friend WithEvents BT_Z4 As System.Windows.Controls.Button
-    Friend WithEvents TB_ZM4 As System.Windows.Controls.TextBox
-    Friend WithEvents LB_ZM4 As System.Windows.Controls.Label
-    Friend WithEvents TB_ZL4 As System.Windows.Controls.TextBox
-    Friend WithEvents IM_ZDY4 As System.Windows.Controls.Image
-    Friend WithEvents LB_ZL4 As System.Windows.Controls.Label
-    Friend WithEvents Gr_ZDY1_Copy3 As System.Windows.Controls.Grid
-
-    ''' <summary>
     ''' Enters edit mode for slot 47. It shows the label and path fields and turns the button into a
     ''' right-aligned "√ " confirm button, so the next click takes the commit branch of ZDY_Z47.
     ''' </summary>
@@ -75,7 +41,7 @@ Partial Public Class UserControl1
     ''' Click handler for slot 47. While ZDY_BO47 is True a click commits the edited label and path;
     ''' otherwise it launches ZDYap47.
     ''' </summary>
-    Sub ZDY_Z47()
+    Sub ZDY_Z47() Handles BT_Z47.Click
         If ZDY_BO47 = True Then
             ' The path is stored before the empty check, so an empty box leaves ZDYap47 as ""
             ' rather than the previous target.
@@ -156,7 +122,7 @@ Partial Public Class UserControl1
         ZDY_G()
         ZDY_BO48 = False
     End Sub
-    Sub ZDY_Z48()
+    Sub ZDY_Z48() Handles BT_Z48.Click
         If ZDY_BO48 = True Then
             ZDYap48 = TB_ZL48.Text
             If TB_ZL48.Text <> "" Then
@@ -225,7 +191,7 @@ Partial Public Class UserControl1
         ZDY_G()
         ZDY_BO49 = False
     End Sub
-    Sub ZDY_Z49()
+    Sub ZDY_Z49() Handles BT_Z49.Click
         If ZDY_BO49 = True Then
             ZDYap49 = TB_ZL49.Text
             If TB_ZL49.Text <> "" Then
@@ -294,7 +260,7 @@ Partial Public Class UserControl1
         ZDY_G()
         ZDY_BO50 = False
     End Sub
-    Sub ZDY_Z50()
+    Sub ZDY_Z50() Handles BT_Z50.Click
         If ZDY_BO50 = True Then
             ZDYap50 = TB_ZL50.Text
             If TB_ZL50.Text <> "" Then

@@ -29,7 +29,7 @@ Partial Public Class UserControl1
     ''' Click handler for slot 39. While ZDY_BO39 is True the click confirms the edit; otherwise it
     ''' opens the stored target.
     ''' </summary>
-    Public Sub ZDY_Z39()
+    Public Sub ZDY_Z39() Handles BT_Z39.Click
         If ZDY_BO39 Then
             ' This is stored before the empty check, so an empty box leaves ZDYap39 as an empty
             ' string rather than Nothing.
@@ -135,7 +135,7 @@ Partial Public Class UserControl1
     ''' Click handler for slot 40, with the same confirm-or-launch rules as slot 39. An empty path
     ''' leaves it in edit mode.
     ''' </summary>
-    Public Sub ZDY_Z40()
+    Public Sub ZDY_Z40() Handles BT_Z40.Click
         If ZDY_BO40 Then
             ZDYap40 = TB_ZL40.Text
             If TB_ZL40.Text <> "" Then
@@ -215,7 +215,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Click handler for slot 41, with the same confirm-or-launch rules as slot 39.
     ''' </summary>
-    Public Sub ZDY_Z41()
+    Public Sub ZDY_Z41() Handles BT_Z41.Click
         If ZDY_BO41 Then
             ZDYap41 = TB_ZL41.Text
             If TB_ZL41.Text <> "" Then
@@ -295,7 +295,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Click handler for slot 42, with the same confirm-or-launch rules as slot 39.
     ''' </summary>
-    Public Sub ZDY_Z42()
+    Public Sub ZDY_Z42() Handles BT_Z42.Click
         If ZDY_BO42 Then
             ZDYap42 = TB_ZL42.Text
             If TB_ZL42.Text <> "" Then
@@ -374,7 +374,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Click handler for slot 43, with the same confirm-or-launch rules as slot 39.
     ''' </summary>
-    Public Sub ZDY_Z43()
+    Public Sub ZDY_Z43() Handles BT_Z43.Click
         If ZDY_BO43 Then
             ZDYap43 = TB_ZL43.Text
             If TB_ZL43.Text <> "" Then
@@ -453,7 +453,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Click handler for slot 44, with the same confirm-or-launch rules as slot 39.
     ''' </summary>
-    Public Sub ZDY_Z44()
+    Public Sub ZDY_Z44() Handles BT_Z44.Click
         If ZDY_BO44 Then
             ZDYap44 = TB_ZL44.Text
             If TB_ZL44.Text <> "" Then
@@ -534,7 +534,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Click handler for slot 45, with the same confirm-or-launch rules as slot 39.
     ''' </summary>
-    Public Sub ZDY_Z45()
+    Public Sub ZDY_Z45() Handles BT_Z45.Click
         If ZDY_BO45 Then
             ZDYap45 = TB_ZL45.Text
             If TB_ZL45.Text <> "" Then
@@ -615,7 +615,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Click handler for slot 46, with the same confirm-or-launch rules as slot 39.
     ''' </summary>
-    Public Sub ZDY_Z46()
+    Public Sub ZDY_Z46() Handles BT_Z46.Click
         If ZDY_BO46 Then
             ZDYap46 = TB_ZL46.Text
             If TB_ZL46.Text <> "" Then

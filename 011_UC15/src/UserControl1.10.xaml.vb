@@ -9,7 +9,7 @@ Partial Public Class UserControl1
     ''' Click handler for slot 31. While ZDY_BO31 is True, the click commits the edited label and
     ''' path. Otherwise it opens the stored path.
     ''' </summary>
-    Public Sub ZDY_Z31()
+    Public Sub ZDY_Z31() Handles BT_Z31.Click
         If ZDY_BO31 = True Then
             ' The path is stored before the empty check. An empty box therefore leaves ZDYap31 as
             ' an empty string, not the previous target.
@@ -111,7 +111,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same commit-or-launch rules as ZDY_Z31, for slot 32.
     ''' </summary>
-    Public Sub ZDY_Z32()
+    Public Sub ZDY_Z32() Handles BT_Z32.Click
         If ZDY_BO32 = True Then
             ZDYap32 = TB_ZL32.Text
             If TB_ZL32.Text <> "" Then
@@ -190,7 +190,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch rules as ZDY_Z31, for slot 33. An empty path keeps the slot in edit
     ''' mode.
     ''' </summary>
-    Public Sub ZDY_Z33()
+    Public Sub ZDY_Z33() Handles BT_Z33.Click
         If ZDY_BO33 = True Then
             ZDYap33 = TB_ZL33.Text
             If TB_ZL33.Text <> "" Then
@@ -269,7 +269,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch rules as ZDY_Z31, for slot 34. An empty path keeps the slot in edit
     ''' mode.
     ''' </summary>
-    Public Sub ZDY_Z34()
+    Public Sub ZDY_Z34() Handles BT_Z34.Click
         If ZDY_BO34 = True Then
             ZDYap34 = TB_ZL34.Text
             If TB_ZL34.Text <> "" Then
@@ -348,7 +348,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch rules as ZDY_Z31, for slot 35. An empty path keeps the slot in edit
     ''' mode.
     ''' </summary>
-    Public Sub ZDY_Z35()
+    Public Sub ZDY_Z35() Handles BT_Z35.Click
         If ZDY_BO35 = True Then
             ZDYap35 = TB_ZL35.Text
             If TB_ZL35.Text <> "" Then
@@ -427,7 +427,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch rules as ZDY_Z31, for slot 36. An empty path keeps the slot in edit
     ''' mode.
     ''' </summary>
-    Public Sub ZDY_Z36()
+    Public Sub ZDY_Z36() Handles BT_Z36.Click
         If ZDY_BO36 = True Then
             ZDYap36 = TB_ZL36.Text
             If TB_ZL36.Text <> "" Then
@@ -506,7 +506,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch rules as ZDY_Z31, for slot 37. An empty path keeps the slot in edit
     ''' mode.
     ''' </summary>
-    Public Sub ZDY_Z37()
+    Public Sub ZDY_Z37() Handles BT_Z37.Click
         If ZDY_BO37 = True Then
             ZDYap37 = TB_ZL37.Text
             If TB_ZL37.Text <> "" Then
@@ -585,7 +585,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch rules as ZDY_Z31, for slot 38. An empty path keeps the slot in edit
     ''' mode.
     ''' </summary>
-    Public Sub ZDY_Z38()
+    Public Sub ZDY_Z38() Handles BT_Z38.Click
         If ZDY_BO38 = True Then
             ZDYap38 = TB_ZL38.Text
             If TB_ZL38.Text <> "" Then

@@ -10,7 +10,6 @@ Partial Public Class UserControl1
 
 #Region "定义，电阻，电容，电感等"
 
-    Private _contentLoaded As Boolean
 
 #End Region
 

@@ -474,4 +474,261 @@ Partial Public Class UserControl1
             TB_ZL50.Text = open.FileName
         End If
     End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL1.
+    ''' </summary>
+    Private Sub LB_ZL1_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL1.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL1.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL2.
+    ''' </summary>
+    Private Sub LB_ZL2_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL2.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL2.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL3.
+    ''' </summary>
+    Private Sub LB_ZL3_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL3.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL3.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL4.
+    ''' </summary>
+    Private Sub LB_ZL4_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL4.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL4.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL5.
+    ''' </summary>
+    Private Sub LB_ZL5_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL5.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL5.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL6.
+    ''' </summary>
+    Private Sub LB_ZL6_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL6.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL6.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL7.
+    ''' </summary>
+    Private Sub LB_ZL7_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL7.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL7.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL8.
+    ''' </summary>
+    Private Sub LB_ZL8_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL8.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL8.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL9.
+    ''' </summary>
+    Private Sub LB_ZL9_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL9.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL9.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL10.
+    ''' </summary>
+    Private Sub LB_ZL10_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL10.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL10.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL11.
+    ''' </summary>
+    Private Sub LB_ZL11_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL11.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL11.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL12.
+    ''' </summary>
+    Private Sub LB_ZL12_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL12.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL12.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL13.
+    ''' </summary>
+    Private Sub LB_ZL13_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL13.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL13.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL14.
+    ''' </summary>
+    Private Sub LB_ZL14_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL14.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL14.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL15.
+    ''' </summary>
+    Private Sub LB_ZL15_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL15.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL15.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL16.
+    ''' </summary>
+    Private Sub LB_ZL16_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL16.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL16.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same steps as the LB_ZL18 handler, writing only into TB_ZL17.
+    ''' </summary>
+    Private Sub LB_ZL17_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles LB_ZL17.MouseLeftButtonUp
+        Dim open As New OpenFileDialog()
+        Dim ten_file As String = open.FileName
+        If open.ShowDialog() = True Then
+            ten_file = open.FileName
+        End If
+        If ten_file <> "" Then
+            TB_ZL17.Text = open.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The context menu of slot button n: 编辑 runs ZDY_Bn and 删除 runs ZDY_Dn, n being the
+    ''' MenuItem's Tag.
+    ''' </summary>
+    Private Sub MI_ZDY_B_Click(sender As Object, e As Windows.RoutedEventArgs)
+        CallByName(Me, "ZDY_B" & sender.Tag, CallType.Method)
+    End Sub
+
+    Private Sub MI_ZDY_D_Click(sender As Object, e As Windows.RoutedEventArgs)
+        CallByName(Me, "ZDY_D" & sender.Tag, CallType.Method)
+    End Sub
+
+    ''' <summary>
+    ''' A click on icon IM_ZDYn does what a click on button BT_Zn does: ZDY_Zn.
+    ''' </summary>
+    Private Sub IM_ZDY_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs)
+        CallByName(Me, "ZDY_Z" & Mid(sender.Name, 7), CallType.Method)
+    End Sub
 End Class

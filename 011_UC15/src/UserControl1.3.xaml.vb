@@ -16,7 +16,7 @@ Partial Public Class UserControl1
     ''' be loaded, the user gets one message and Bo_ZDY is set. A short or bad record silently ends
     ''' the load at that record.
     ''' </summary>
-    Public Sub ZDY_DQ()
+    Public Sub ZDY_DQ() Handles Me.Loaded
         ' The ZDY_gx locals take the path text of each record, and the ZDY_zm locals below take
         ' the display name. Both start empty on every call, so the concatenations start from a
         ' clean value.

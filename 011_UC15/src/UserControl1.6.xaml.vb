@@ -48,7 +48,7 @@ Partial Public Class UserControl1
     ''' This is the click handler for slot 1. In edit mode it saves the typed name and path;
     ''' otherwise it opens the saved target.
     ''' </summary>
-    Public Sub ZDY_Z1()
+    Public Sub ZDY_Z1() Handles BT_Z1.Click
         If ZDY_BO1 = True Then
             ' The path is stored before the emptiness check, so an empty entry is saved as ""
             ' rather than keeping the old path.
@@ -150,7 +150,7 @@ Partial Public Class UserControl1
     ''' Same save-or-launch rules as ZDY_Z1, for slot 2. A failed launch is swallowed without a
     ''' second attempt.
     ''' </summary>
-    Public Sub ZDY_Z2()
+    Public Sub ZDY_Z2() Handles BT_Z2.Click
         If ZDY_BO2 = True Then
             ZDYap2 = TB_ZL2.Text
             If TB_ZL2.Text <> "" Then
@@ -233,7 +233,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-launch rules as ZDY_Z1, for slot 3, with no second launch attempt.
     ''' </summary>
-    Public Sub ZDY_Z3()
+    Public Sub ZDY_Z3() Handles BT_Z3.Click
         If ZDY_BO3 = True Then
             ZDYap3 = TB_ZL3.Text
             If TB_ZL3.Text <> "" Then
@@ -312,7 +312,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-launch rules as ZDY_Z1, for slot 4, with no second launch attempt.
     ''' </summary>
-    Public Sub ZDY_Z4()
+    Public Sub ZDY_Z4() Handles BT_Z4.Click
         If ZDY_BO4 = True Then
             ZDYap4 = TB_ZL4.Text
             If TB_ZL4.Text <> "" Then
@@ -395,7 +395,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-launch rules as ZDY_Z1, for slot 5, with no second launch attempt.
     ''' </summary>
-    Public Sub ZDY_Z5()
+    Public Sub ZDY_Z5() Handles BT_Z5.Click
         If ZDY_BO5 = True Then
             ZDYap5 = TB_ZL5.Text
             If TB_ZL5.Text <> "" Then
@@ -478,7 +478,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-launch rules as ZDY_Z1, for slot 6, with no second launch attempt.
     ''' </summary>
-    Public Sub ZDY_Z6()
+    Public Sub ZDY_Z6() Handles BT_Z6.Click
         If ZDY_BO6 = True Then
             ZDYap6 = TB_ZL6.Text
             If TB_ZL6.Text <> "" Then
@@ -561,7 +561,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-launch rules as ZDY_Z1, for slot 7, with no second launch attempt.
     ''' </summary>
-    Public Sub ZDY_Z7()
+    Public Sub ZDY_Z7() Handles BT_Z7.Click
         If ZDY_BO7 = True Then
             ZDYap7 = TB_ZL7.Text
             If TB_ZL7.Text <> "" Then

@@ -13,7 +13,7 @@ Partial Public Class UserControl1
     ''' Slot 8 handler with two modes. While ZDY_BO8 is True the call commits the values typed in
     ''' the fields; otherwise it launches the stored path.
     ''' </summary>
-    Sub ZDY_Z8() '自定义
+    Sub ZDY_Z8() Handles BT_Z8.Click '自定义
         If ZDY_BO8 = True Then
             ' The path is stored before the empty check, so an empty entry leaves ZDYap8 as ""
             ' rather than keeping the old target.
@@ -117,7 +117,7 @@ Partial Public Class UserControl1
     ''' Slot 9 works the same way as slot 8: it commits while ZDY_BO9 is True and launches ZDYap9
     ''' otherwise.
     ''' </summary>
-    Sub ZDY_Z9() '自定义  单击
+    Sub ZDY_Z9() Handles BT_Z9.Click '自定义  单击
         If ZDY_BO9 = True Then
             ' An empty entry overwrites any earlier path with "".
             ZDYap9 = TB_ZL9.Text
@@ -207,7 +207,7 @@ Partial Public Class UserControl1
     ''' Slot 10 commit and launch, following the same label, file name and raw text fallback as the
     ''' other slots.
     ''' </summary>
-    Sub ZDY_Z10() '自定义  单击
+    Sub ZDY_Z10() Handles BT_Z10.Click '自定义  单击
         If ZDY_BO10 = True Then
             ZDYap10 = TB_ZL10.Text
             If TB_ZL10.Text <> "" Then
@@ -288,7 +288,7 @@ Partial Public Class UserControl1
     ''' Slot 11 commit and launch. The label wins over the file name, and the raw path is the last
     ''' fallback.
     ''' </summary>
-    Sub ZDY_Z11() '自定义  单击
+    Sub ZDY_Z11() Handles BT_Z11.Click '自定义  单击
         If ZDY_BO11 = True Then
             ZDYap11 = TB_ZL11.Text
             If TB_ZL11.Text <> "" Then
@@ -367,7 +367,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Slot 12 commit and launch, with the same fallbacks and the same silent launch failures.
     ''' </summary>
-    Sub ZDY_Z12() '自定义  单击
+    Sub ZDY_Z12() Handles BT_Z12.Click '自定义  单击
         If ZDY_BO12 = True Then
             ZDYap12 = TB_ZL12.Text
             If TB_ZL12.Text <> "" Then
@@ -447,7 +447,7 @@ Partial Public Class UserControl1
     ''' Slot 13 commit and launch. Here the label is stored directly before the final ZDY_G call, as
     ''' in the other slots.
     ''' </summary>
-    Sub ZDY_Z13() '自定义  单击
+    Sub ZDY_Z13() Handles BT_Z13.Click '自定义  单击
         If ZDY_BO13 = True Then
             ZDYap13 = TB_ZL13.Text
             If TB_ZL13.Text <> "" Then
@@ -518,7 +518,7 @@ Partial Public Class UserControl1
         TB_ZL14.Visibility = Visibility.Collapsed
         IM_ZDY14.Source = Nothing
         BT_Z14.Content = ""
-        BT_Z14.Opacity = 0.14
+        BT_Z14.Opacity = 0.2
         ZDYap14 = Nothing
         ZDY_G()
         ZDY_BO14 = False
@@ -526,7 +526,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Slot 14 commit and launch. It stays in commit mode while the path is empty.
     ''' </summary>
-    Sub ZDY_Z14() '自定义  单击
+    Sub ZDY_Z14() Handles BT_Z14.Click '自定义  单击
         If ZDY_BO14 = True Then
             ZDYap14 = TB_ZL14.Text
             If TB_ZL14.Text <> "" Then
@@ -604,7 +604,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Slot 15 commit and launch, with the same label fallback and swallowed launch errors.
     ''' </summary>
-    Sub ZDY_Z15() '自定义  单击
+    Sub ZDY_Z15() Handles BT_Z15.Click '自定义  单击
         If ZDY_BO15 = True Then
             ZDYap15 = TB_ZL15.Text
             If TB_ZL15.Text <> "" Then

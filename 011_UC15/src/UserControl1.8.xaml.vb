@@ -36,7 +36,7 @@ Partial Public Class UserControl1
         ZDY_BO16 = False
     End Sub
 
-    Public Sub ZDY_Z16()
+    Public Sub ZDY_Z16() Handles BT_Z16.Click
         ' True means the slot is in edit mode and this call saves the typed caption and path.
         ' False means it opens the saved path.
         If ZDY_BO16 = True Then
@@ -107,7 +107,7 @@ Partial Public Class UserControl1
             ' swallowed and the click does nothing. This includes the empty or Nothing path of
             ' a cleared slot.
             Try
-                Diagnostics.Process.Start(ZDYap16)
+                Process.Start(ZDYap16)
             Catch ex As Exception
             End Try
         End If
@@ -155,7 +155,7 @@ Partial Public Class UserControl1
     ''' Same save-or-open steps and rules as ZDY_Z16, for slot 17, including staying in edit
     ''' mode when the path is empty.
     ''' </summary>
-    Public Sub ZDY_Z17()
+    Public Sub ZDY_Z17() Handles BT_Z17.Click
         If ZDY_BO17 = True Then
             ZDYap17 = TB_ZL17.Text
             If TB_ZL17.Text <> "" Then
@@ -197,7 +197,7 @@ Partial Public Class UserControl1
             ZDY_G()
         Else
             Try
-                Diagnostics.Process.Start(ZDYap17)
+                Process.Start(ZDYap17)
             Catch ex As Exception
             End Try
         End If
@@ -240,7 +240,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-open steps as ZDY_Z16, for slot 18.
     ''' </summary>
-    Public Sub ZDY_Z18()
+    Public Sub ZDY_Z18() Handles BT_Z18.Click
         If ZDY_BO18 = True Then
             ZDYap18 = TB_ZL18.Text
             If TB_ZL18.Text <> "" Then
@@ -282,7 +282,7 @@ Partial Public Class UserControl1
             ZDY_G()
         Else
             Try
-                Diagnostics.Process.Start(ZDYap18)
+                Process.Start(ZDYap18)
             Catch ex As Exception
             End Try
         End If
@@ -325,7 +325,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-open steps as ZDY_Z16, for slot 19.
     ''' </summary>
-    Public Sub ZDY_Z19()
+    Public Sub ZDY_Z19() Handles BT_Z19.Click
         If ZDY_BO19 = True Then
             ZDYap19 = TB_ZL19.Text
             If TB_ZL19.Text <> "" Then
@@ -367,7 +367,7 @@ Partial Public Class UserControl1
             ZDY_G()
         Else
             Try
-                Diagnostics.Process.Start(ZDYap19)
+                Process.Start(ZDYap19)
             Catch ex As Exception
             End Try
         End If
@@ -410,7 +410,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-open steps as ZDY_Z16, for slot 20.
     ''' </summary>
-    Public Sub ZDY_Z20()
+    Public Sub ZDY_Z20() Handles BT_Z20.Click
         If ZDY_BO20 = True Then
             ZDYap20 = TB_ZL20.Text
             If TB_ZL20.Text <> "" Then
@@ -452,7 +452,7 @@ Partial Public Class UserControl1
             ZDY_G()
         Else
             Try
-                Diagnostics.Process.Start(ZDYap20)
+                Process.Start(ZDYap20)
             Catch ex As Exception
             End Try
         End If
@@ -495,7 +495,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-open steps as ZDY_Z16, for slot 21.
     ''' </summary>
-    Public Sub ZDY_Z21()
+    Public Sub ZDY_Z21() Handles BT_Z21.Click
         If ZDY_BO21 = True Then
             ZDYap21 = TB_ZL21.Text
             If TB_ZL21.Text <> "" Then
@@ -537,7 +537,7 @@ Partial Public Class UserControl1
             ZDY_G()
         Else
             Try
-                Diagnostics.Process.Start(ZDYap21)
+                Process.Start(ZDYap21)
             Catch ex As Exception
             End Try
         End If
@@ -580,7 +580,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-open steps as ZDY_Z16, for slot 22.
     ''' </summary>
-    Public Sub ZDY_Z22()
+    Public Sub ZDY_Z22() Handles BT_Z22.Click
         If ZDY_BO22 = True Then
             ZDYap22 = TB_ZL22.Text
             If TB_ZL22.Text <> "" Then
@@ -622,7 +622,7 @@ Partial Public Class UserControl1
             ZDY_G()
         Else
             Try
-                Diagnostics.Process.Start(ZDYap22)
+                Process.Start(ZDYap22)
             Catch ex As Exception
             End Try
         End If
@@ -665,7 +665,7 @@ Partial Public Class UserControl1
     ''' <summary>
     ''' Same save-or-open steps as ZDY_Z16, for slot 23.
     ''' </summary>
-    Public Sub ZDY_Z23()
+    Public Sub ZDY_Z23() Handles BT_Z23.Click
         If ZDY_BO23 = True Then
             ZDYap23 = TB_ZL23.Text
             If TB_ZL23.Text <> "" Then
@@ -707,7 +707,7 @@ Partial Public Class UserControl1
             ZDY_G()
         Else
             Try
-                Diagnostics.Process.Start(ZDYap23)
+                Process.Start(ZDYap23)
             Catch ex As Exception
             End Try
         End If

@@ -50,7 +50,7 @@ Partial Public Class UserControl1
     ''' The slot button has two roles. While ZDY_BO24 is True it commits the typed name and path.
     ''' Otherwise it opens the stored target.
     ''' </summary>
-    Sub ZDY_Z24()
+    Sub ZDY_Z24() Handles BT_Z24.Click
         If ZDY_BO24 Then
             ' This is stored before the empty check, so an empty commit leaves ZDYap24 as ""
             ' rather than the earlier path.
@@ -151,7 +151,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch logic as ZDY_Z24, for slot 25. An empty path leaves ZDY_BO25 True, and
     ''' a cleared slot launches nothing.
     ''' </summary>
-    Sub ZDY_Z25()
+    Sub ZDY_Z25() Handles BT_Z25.Click
         If ZDY_BO25 Then
             ZDYap25 = TB_ZL25.Text
             If TB_ZL25.Text <> "" Then
@@ -233,7 +233,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch logic as ZDY_Z24, for slot 26. An empty path leaves ZDY_BO26 True, and
     ''' a cleared slot launches nothing.
     ''' </summary>
-    Sub ZDY_Z26()
+    Sub ZDY_Z26() Handles BT_Z26.Click
         If ZDY_BO26 Then
             ZDYap26 = TB_ZL26.Text
             If TB_ZL26.Text <> "" Then
@@ -316,7 +316,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch logic as ZDY_Z24, for slot 27. An empty path leaves ZDY_BO27 True, and
     ''' a cleared slot launches nothing.
     ''' </summary>
-    Sub ZDY_Z27()
+    Sub ZDY_Z27() Handles BT_Z27.Click
         If ZDY_BO27 Then
             ZDYap27 = TB_ZL27.Text
             If TB_ZL27.Text <> "" Then
@@ -398,7 +398,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch logic as ZDY_Z24, for slot 28. An empty path leaves ZDY_BO28 True, and
     ''' a cleared slot launches nothing.
     ''' </summary>
-    Sub ZDY_Z28()
+    Sub ZDY_Z28() Handles BT_Z28.Click
         If ZDY_BO28 Then
             ZDYap28 = TB_ZL28.Text
             If TB_ZL28.Text <> "" Then
@@ -481,7 +481,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch logic as ZDY_Z24, for slot 29. An empty path leaves ZDY_BO29 True, and
     ''' a cleared slot launches nothing.
     ''' </summary>
-    Sub ZDY_Z29()
+    Sub ZDY_Z29() Handles BT_Z29.Click
         If ZDY_BO29 Then
             ZDYap29 = TB_ZL29.Text
             If TB_ZL29.Text <> "" Then
@@ -564,7 +564,7 @@ Partial Public Class UserControl1
     ''' Same commit-or-launch logic as ZDY_Z24, for slot 30. An empty path leaves ZDY_BO30 True, and
     ''' a cleared slot launches nothing.
     ''' </summary>
-    Sub ZDY_Z30()
+    Sub ZDY_Z30() Handles BT_Z30.Click
         If ZDY_BO30 Then
             ZDYap30 = TB_ZL30.Text
             If TB_ZL30.Text <> "" Then
