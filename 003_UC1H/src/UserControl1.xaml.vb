@@ -1195,12 +1195,14 @@ Partial Public Class UserControl1
             Else
                 SiJG_EI1 = SiKEi_ES1 / 1000
             End If
+            SuKJG()
         Else
             TBK1H_MS.Text = "超出范围！"
             TBK1H_ES0.Text = ""
             TBK1H_EI0.Text = ""
+            TBK1H_ES1.Text = ""
+            TBK1H_EI1.Text = ""
         End If
-        SuKJG()
 
         If Bo_Ph = True Then
             If BoDM1dm2 = False Then
@@ -1360,12 +1362,14 @@ Partial Public Class UserControl1
                 SiJG_ES1 = SiKEi_ES1 / 1000
             End If
             TBK1H_MS.Text = ""
+            SuKJG()
         Else
             TBK1H_MS.Text = "超出范围！"
             TBK1H_ES0.Text = ""
             TBK1H_EI0.Text = ""
+            TBK1H_ES1.Text = ""
+            TBK1H_EI1.Text = ""
         End If
-        SuKJG()
         If Bo_Ph = True Then
             If BoDM1dm2 = False Then
                 If TBK1H_EI1.Visibility = Visibility.Hidden Then  '震动只运行一次
@@ -1410,12 +1414,14 @@ Partial Public Class UserControl1
                 SiJG_ES1 = (SiKEi_ES1 + SiDELTA) / 1000
             End If
             TBK1H_MS.Text = ""
+            SuKJG()
         Else
             TBK1H_MS.Text = "超出范围！"
             TBK1H_ES0.Text = ""
             TBK1H_EI0.Text = ""
+            TBK1H_ES1.Text = ""
+            TBK1H_EI1.Text = ""
         End If
-        SuKJG()
         If Bo_Ph = True Then
             If BoDM1dm2 = False Then
                 If TBK1H_EI1.Visibility = Visibility.Hidden Then  '震动只运行一次
@@ -1457,12 +1463,14 @@ Partial Public Class UserControl1
                 SiJG_ES1 = SiZes_ei1 / 1000
             End If
             TBK1H_MS.Text = ""
+            SuZJG()
         Else
             TBK1H_MS.Text = "超出范围！"
             TBK1H_ES0.Text = ""
             TBK1H_EI0.Text = ""
+            TBK1H_es2.Text = ""
+            TBK1H_ei2.Text = ""
         End If
-        SuZJG()
         If Bo_Ph = True Then
             If BoDM1dm2 = False Then
                 If TBK1H_EI1.Visibility = Visibility.Hidden Then  '震动只运行一次
@@ -1503,12 +1511,14 @@ Partial Public Class UserControl1
                 SiJG_EI1 = SiZes_ei1 / 1000
             End If
             TBK1H_MS.Text = ""
+            SuZJG()
         Else
             TBK1H_MS.Text = "超出范围！"
             TBK1H_ES0.Text = ""
             TBK1H_EI0.Text = ""
+            TBK1H_es2.Text = ""
+            TBK1H_ei2.Text = ""
         End If
-        SuZJG()
         If Bo_Ph = True Then
             If BoDM1dm2 = False Then
                 If TBK1H_EI1.Visibility = Visibility.Hidden Then  '震动只运行一次
