@@ -51,11 +51,11 @@ Partial Public Class UserControl1
         '初始读取文件
         Try
             ' XML 文件路径
-            strPath_IT = System.IO.Directory.GetCurrentDirectory & "\Data\标准公差数值.xml"
-            ' These paths are built from the process's current directory, so the Data folder must
-            ' sit under the directory the program is started from.
-            strPath_K1 = System.IO.Directory.GetCurrentDirectory & "\Data\孔的基本偏差数值.xml"
-            strPath_Z1 = System.IO.Directory.GetCurrentDirectory & "\Data\轴的基本偏差数值.xml"
+            strPath_IT = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & "\Data\标准公差数值.xml"
+            ' These paths are built from the executable's folder, so the Data folder must sit
+            ' beside the program, whatever directory it is started from.
+            strPath_K1 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & "\Data\孔的基本偏差数值.xml"
+            strPath_Z1 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & "\Data\轴的基本偏差数值.xml"
             XmlDoc_IT = New XmlDocument()
             XmlDoc_IT.Load(strPath_IT)
             XMl_RootNode_IT = XmlDoc_IT.DocumentElement

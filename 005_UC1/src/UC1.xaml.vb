@@ -126,8 +126,8 @@ Public Class UserControl1
             UCQ100 = TC1.SelectedIndex
             SUB1_123toABC()
             Dim ax As Assembly, Type1 As Type
-            ' The path depends on the current directory, not the executable's folder.
-            ax = Assembly.UnsafeLoadFrom(Directory.GetCurrentDirectory + "\Module\UC1" + UCQ1 + ".dll")
+            ' The path is built from the executable's folder, not from the working directory.
+            ax = Assembly.UnsafeLoadFrom(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) + "\Module\UC1" + UCQ1 + ".dll")
             Type1 = ax.GetType("UC1" + UCQ1 + ".UserControl1")
             Dim obj As Object = ax.CreateInstance(Type1.FullName)
             ' Any failure is swallowed and leaves the grid empty.
@@ -142,7 +142,7 @@ Public Class UserControl1
             UCQ100 = TC1.SelectedIndex
             SUB1_123toABC()
             Dim ax As Assembly, Type1 As Type
-            ax = Assembly.UnsafeLoadFrom(Directory.GetCurrentDirectory + "\Module\UC1" + UCQ1 + "_ZY.dll")
+            ax = Assembly.UnsafeLoadFrom(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) + "\Module\UC1" + UCQ1 + "_ZY.dll")
             Type1 = ax.GetType("UC1" + UCQ1 + "_ZY.UserControl1")
             Dim obj As Object = ax.CreateInstance(Type1.FullName)
             Gr100_ZY.Children.Add(obj)

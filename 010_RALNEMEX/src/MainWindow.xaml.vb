@@ -255,9 +255,8 @@ Partial Public Class MainWindow
             ' Tab index is zero-based and module numbers start at 1, so selecting index 3 loads
             ' Module\UC4.dll and creates type UC4.UserControl1.
             UCQ0 = TC0.SelectedIndex + 1
-            ' The path is built from the current working directory, not from the executable's
-            ' folder.
-            Dim path As String = Directory.GetCurrentDirectory & "\Module\" & "UC" & UCQ0 & ".dll"
+            ' The path is built from the executable's folder, not from the working directory.
+            Dim path As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & "\Module\" & "UC" & UCQ0 & ".dll"
             Dim ass As Reflection.Assembly = Reflection.Assembly.UnsafeLoadFrom(path)
             Dim mytype As Type = ass.GetType("UC" & UCQ0 & ".UserControl1")
             Dim myobj As Object = ass.CreateInstance(mytype.FullName)

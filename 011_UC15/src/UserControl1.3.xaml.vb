@@ -383,10 +383,9 @@ Partial Public Class UserControl1
         ' below therefore comes from those steps alone. Errors in individual records are absorbed
         ' by the inner Try and never warn the user.
         Try
-            ' GetCurrentDirectory is the process working directory. That need not be the folder
-            ' holding the executable, so starting the program from another directory makes this
-            ' load fail and shows the warning.
-            Dim xmlhj As String = System.IO.Directory.GetCurrentDirectory & "\自定义\ZDY.xml"
+            ' The file is found beside the executable, whatever directory the program is started
+            ' from.
+            Dim xmlhj As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & "\自定义\ZDY.xml"
             ' xmlsz is the position of slot 1's record among the root's children, and nothing here
             ' changes it. Every slot reads ChildNodes(xmlsz + n - 1), so a different value shifts
             ' all fifty slots together. With xmlsz = 0, slot 50 reads ChildNodes(49).
@@ -471,16 +470,16 @@ Partial Public Class UserControl1
                                 ' slot's fallback.
                                 ZDY_ZDYap = ZDYap1
                                 ZDY_LZ()
-                                ' The fallback path is the working directory joined to ZDY_ZDYZ1
+                                ' The fallback path is the executable's folder joined to ZDY_ZDYZ1
                                 ' by plain concatenation, with no separator added. For a usable
                                 ' path, ZDY_ZDYZ1 therefore has to begin with "\". Example:
                                 ' "D:\App" & "\Tools\app.exe" gives "D:\App\Tools\app.exe", but
                                 ' "Tools\app.exe" would give "D:\AppTools\app.exe".
-                                IM_ZDY1.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
+                                IM_ZDY1.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
                                 ' The fallback icon is loaded before this path is stored. If that
                                 ' GetIcon throws, ex2 swallows it, and TB_ZL1, the label and
                                 ' ZDYap1 keep the original path set in the first Try.
-                                ZDYap1_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                ZDYap1_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL1.Text = ZDYap1_2
                                 ' With no name, the label is now taken from the fallback path, not
                                 ' the path in the file.
@@ -551,8 +550,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap2
                                 ZDY_LZ()
-                                IM_ZDY2.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap2_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY2.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap2_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL2.Text = ZDYap2_2
                                 If ZDYmz2 <> "" Then
                                     BT_Z2.Content = ZDYmz2
@@ -617,8 +616,8 @@ Partial Public Class UserControl1
                                 ' nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap3
                                 ZDY_LZ()
-                                IM_ZDY3.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap3_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY3.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap3_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL3.Text = ZDYap3_2
                                 If ZDYmz3 <> "" Then
                                     BT_Z3.Content = ZDYmz3
@@ -683,8 +682,8 @@ Partial Public Class UserControl1
                                 ' only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap4
                                 ZDY_LZ()
-                                IM_ZDY4.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap4_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY4.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap4_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL4.Text = ZDYap4_2
                                 If ZDYmz4 <> "" Then
                                     BT_Z4.Content = ZDYmz4
@@ -749,8 +748,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap5
                                 ZDY_LZ()
-                                IM_ZDY5.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap5_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY5.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap5_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL5.Text = ZDYap5_2
                                 If ZDYmz5 <> "" Then
                                     BT_Z5.Content = ZDYmz5
@@ -815,8 +814,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap6
                                 ZDY_LZ()
-                                IM_ZDY6.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap6_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY6.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap6_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL6.Text = ZDYap6_2
                                 If ZDYmz6 <> "" Then
                                     BT_Z6.Content = ZDYmz6
@@ -881,8 +880,8 @@ Partial Public Class UserControl1
                                 ' nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap7
                                 ZDY_LZ()
-                                IM_ZDY7.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap7_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY7.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap7_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL7.Text = ZDYap7_2
                                 If ZDYmz7 <> "" Then
                                     BT_Z7.Content = ZDYmz7
@@ -947,8 +946,8 @@ Partial Public Class UserControl1
                                 ' only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap8
                                 ZDY_LZ()
-                                IM_ZDY8.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap8_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY8.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap8_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL8.Text = ZDYap8_2
                                 If ZDYmz8 <> "" Then
                                     BT_Z8.Content = ZDYmz8
@@ -1013,8 +1012,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap9
                                 ZDY_LZ()
-                                IM_ZDY9.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap9_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY9.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap9_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL9.Text = ZDYap9_2
                                 If ZDYmz9 <> "" Then
                                     BT_Z9.Content = ZDYmz9
@@ -1079,8 +1078,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap10
                                 ZDY_LZ()
-                                IM_ZDY10.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap10_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY10.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap10_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL10.Text = ZDYap10_2
                                 If ZDYmz10 <> "" Then
                                     BT_Z10.Content = ZDYmz10
@@ -1145,8 +1144,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap11
                                 ZDY_LZ()
-                                IM_ZDY11.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap11_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY11.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap11_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL11.Text = ZDYap11_2
                                 If ZDYmz11 <> "" Then
                                     BT_Z11.Content = ZDYmz11
@@ -1211,8 +1210,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap12
                                 ZDY_LZ()
-                                IM_ZDY12.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap12_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY12.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap12_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL12.Text = ZDYap12_2
                                 If ZDYmz12 <> "" Then
                                     BT_Z12.Content = ZDYmz12
@@ -1277,8 +1276,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap13
                                 ZDY_LZ()
-                                IM_ZDY13.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap13_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY13.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap13_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL13.Text = ZDYap13_2
                                 If ZDYmz13 <> "" Then
                                     BT_Z13.Content = ZDYmz13
@@ -1343,8 +1342,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap14
                                 ZDY_LZ()
-                                IM_ZDY14.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap14_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY14.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap14_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL14.Text = ZDYap14_2
                                 If ZDYmz14 <> "" Then
                                     BT_Z14.Content = ZDYmz14
@@ -1409,8 +1408,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap15
                                 ZDY_LZ()
-                                IM_ZDY15.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap15_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY15.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap15_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL15.Text = ZDYap15_2
                                 If ZDYmz15 <> "" Then
                                     BT_Z15.Content = ZDYmz15
@@ -1475,8 +1474,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap16
                                 ZDY_LZ()
-                                IM_ZDY16.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap16_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY16.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap16_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL16.Text = ZDYap16_2
                                 If ZDYmz16 <> "" Then
                                     BT_Z16.Content = ZDYmz16
@@ -1541,8 +1540,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap17
                                 ZDY_LZ()
-                                IM_ZDY17.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap17_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY17.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap17_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL17.Text = ZDYap17_2
                                 If ZDYmz17 <> "" Then
                                     BT_Z17.Content = ZDYmz17
@@ -1607,8 +1606,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap18
                                 ZDY_LZ()
-                                IM_ZDY18.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap18_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY18.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap18_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL18.Text = ZDYap18_2
                                 If ZDYmz18 <> "" Then
                                     BT_Z18.Content = ZDYmz18
@@ -1673,8 +1672,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap19
                                 ZDY_LZ()
-                                IM_ZDY19.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap19_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY19.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap19_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL19.Text = ZDYap19_2
                                 If ZDYmz19 <> "" Then
                                     BT_Z19.Content = ZDYmz19
@@ -1739,8 +1738,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap20
                                 ZDY_LZ()
-                                IM_ZDY20.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap20_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY20.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap20_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL20.Text = ZDYap20_2
                                 If ZDYmz20 <> "" Then
                                     BT_Z20.Content = ZDYmz20
@@ -1805,8 +1804,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap21
                                 ZDY_LZ()
-                                IM_ZDY21.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap21_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY21.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap21_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL21.Text = ZDYap21_2
                                 If ZDYmz21 <> "" Then
                                     BT_Z21.Content = ZDYmz21
@@ -1871,8 +1870,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap22
                                 ZDY_LZ()
-                                IM_ZDY22.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap22_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY22.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap22_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL22.Text = ZDYap22_2
                                 If ZDYmz22 <> "" Then
                                     BT_Z22.Content = ZDYmz22
@@ -1937,8 +1936,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap23
                                 ZDY_LZ()
-                                IM_ZDY23.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap23_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY23.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap23_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL23.Text = ZDYap23_2
                                 If ZDYmz23 <> "" Then
                                     BT_Z23.Content = ZDYmz23
@@ -2003,8 +2002,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap24
                                 ZDY_LZ()
-                                IM_ZDY24.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap24_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY24.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap24_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL24.Text = ZDYap24_2
                                 If ZDYmz24 <> "" Then
                                     BT_Z24.Content = ZDYmz24
@@ -2069,8 +2068,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap25
                                 ZDY_LZ()
-                                IM_ZDY25.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap25_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY25.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap25_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL25.Text = ZDYap25_2
                                 If ZDYmz25 <> "" Then
                                     BT_Z25.Content = ZDYmz25
@@ -2135,8 +2134,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap26
                                 ZDY_LZ()
-                                IM_ZDY26.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap26_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY26.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap26_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL26.Text = ZDYap26_2
                                 If ZDYmz26 <> "" Then
                                     BT_Z26.Content = ZDYmz26
@@ -2201,8 +2200,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap27
                                 ZDY_LZ()
-                                IM_ZDY27.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap27_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY27.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap27_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL27.Text = ZDYap27_2
                                 If ZDYmz27 <> "" Then
                                     BT_Z27.Content = ZDYmz27
@@ -2267,8 +2266,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap28
                                 ZDY_LZ()
-                                IM_ZDY28.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap28_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY28.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap28_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL28.Text = ZDYap28_2
                                 If ZDYmz28 <> "" Then
                                     BT_Z28.Content = ZDYmz28
@@ -2333,8 +2332,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap29
                                 ZDY_LZ()
-                                IM_ZDY29.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap29_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY29.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap29_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL29.Text = ZDYap29_2
                                 If ZDYmz29 <> "" Then
                                     BT_Z29.Content = ZDYmz29
@@ -2399,8 +2398,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap30
                                 ZDY_LZ()
-                                IM_ZDY30.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap30_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY30.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap30_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL30.Text = ZDYap30_2
                                 If ZDYmz30 <> "" Then
                                     BT_Z30.Content = ZDYmz30
@@ -2465,8 +2464,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap31
                                 ZDY_LZ()
-                                IM_ZDY31.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap31_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY31.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap31_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL31.Text = ZDYap31_2
                                 If ZDYmz31 <> "" Then
                                     BT_Z31.Content = ZDYmz31
@@ -2531,8 +2530,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap32
                                 ZDY_LZ()
-                                IM_ZDY32.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap32_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY32.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap32_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL32.Text = ZDYap32_2
                                 If ZDYmz32 <> "" Then
                                     BT_Z32.Content = ZDYmz32
@@ -2597,8 +2596,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap33
                                 ZDY_LZ()
-                                IM_ZDY33.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap33_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY33.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap33_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL33.Text = ZDYap33_2
                                 If ZDYmz33 <> "" Then
                                     BT_Z33.Content = ZDYmz33
@@ -2663,8 +2662,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap34
                                 ZDY_LZ()
-                                IM_ZDY34.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap34_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY34.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap34_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL34.Text = ZDYap34_2
                                 If ZDYmz34 <> "" Then
                                     BT_Z34.Content = ZDYmz34
@@ -2729,8 +2728,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap35
                                 ZDY_LZ()
-                                IM_ZDY35.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap35_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY35.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap35_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL35.Text = ZDYap35_2
                                 If ZDYmz35 <> "" Then
                                     BT_Z35.Content = ZDYmz35
@@ -2795,8 +2794,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap36
                                 ZDY_LZ()
-                                IM_ZDY36.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap36_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY36.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap36_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL36.Text = ZDYap36_2
                                 If ZDYmz36 <> "" Then
                                     BT_Z36.Content = ZDYmz36
@@ -2861,8 +2860,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap37
                                 ZDY_LZ()
-                                IM_ZDY37.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap37_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY37.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap37_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL37.Text = ZDYap37_2
                                 If ZDYmz37 <> "" Then
                                     BT_Z37.Content = ZDYmz37
@@ -2927,8 +2926,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap38
                                 ZDY_LZ()
-                                IM_ZDY38.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap38_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY38.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap38_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL38.Text = ZDYap38_2
                                 If ZDYmz38 <> "" Then
                                     BT_Z38.Content = ZDYmz38
@@ -2993,8 +2992,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap39
                                 ZDY_LZ()
-                                IM_ZDY39.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap39_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY39.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap39_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL39.Text = ZDYap39_2
                                 If ZDYmz39 <> "" Then
                                     BT_Z39.Content = ZDYmz39
@@ -3059,8 +3058,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap40
                                 ZDY_LZ()
-                                IM_ZDY40.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap40_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY40.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap40_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL40.Text = ZDYap40_2
                                 If ZDYmz40 <> "" Then
                                     BT_Z40.Content = ZDYmz40
@@ -3125,8 +3124,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap41
                                 ZDY_LZ()
-                                IM_ZDY41.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap41_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY41.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap41_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL41.Text = ZDYap41_2
                                 If ZDYmz41 <> "" Then
                                     BT_Z41.Content = ZDYmz41
@@ -3191,8 +3190,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap42
                                 ZDY_LZ()
-                                IM_ZDY42.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap42_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY42.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap42_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL42.Text = ZDYap42_2
                                 If ZDYmz42 <> "" Then
                                     BT_Z42.Content = ZDYmz42
@@ -3257,8 +3256,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap43
                                 ZDY_LZ()
-                                IM_ZDY43.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap43_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY43.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap43_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL43.Text = ZDYap43_2
                                 If ZDYmz43 <> "" Then
                                     BT_Z43.Content = ZDYmz43
@@ -3323,8 +3322,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap44
                                 ZDY_LZ()
-                                IM_ZDY44.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap44_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY44.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap44_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL44.Text = ZDYap44_2
                                 If ZDYmz44 <> "" Then
                                     BT_Z44.Content = ZDYmz44
@@ -3389,8 +3388,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap45
                                 ZDY_LZ()
-                                IM_ZDY45.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap45_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY45.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap45_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL45.Text = ZDYap45_2
                                 If ZDYmz45 <> "" Then
                                     BT_Z45.Content = ZDYmz45
@@ -3455,8 +3454,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap46
                                 ZDY_LZ()
-                                IM_ZDY46.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap46_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY46.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap46_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL46.Text = ZDYap46_2
                                 If ZDYmz46 <> "" Then
                                     BT_Z46.Content = ZDYmz46
@@ -3521,8 +3520,8 @@ Partial Public Class UserControl1
                                 ' fails, nothing after the failing step changes.
                                 ZDY_ZDYap = ZDYap47
                                 ZDY_LZ()
-                                IM_ZDY47.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap47_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY47.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap47_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL47.Text = ZDYap47_2
                                 If ZDYmz47 <> "" Then
                                     BT_Z47.Content = ZDYmz47
@@ -3587,8 +3586,8 @@ Partial Public Class UserControl1
                                 ' replaced only if the fallback icon loads.
                                 ZDY_ZDYap = ZDYap48
                                 ZDY_LZ()
-                                IM_ZDY48.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap48_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY48.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap48_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL48.Text = ZDYap48_2
                                 If ZDYmz48 <> "" Then
                                     BT_Z48.Content = ZDYmz48
@@ -3653,8 +3652,8 @@ Partial Public Class UserControl1
                                 ' keeps its original path and label.
                                 ZDY_ZDYap = ZDYap49
                                 ZDY_LZ()
-                                IM_ZDY49.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap49_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY49.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap49_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL49.Text = ZDYap49_2
                                 If ZDYmz49 <> "" Then
                                     BT_Z49.Content = ZDYmz49
@@ -3721,8 +3720,8 @@ Partial Public Class UserControl1
                                 ' directory with no separator added.
                                 ZDY_ZDYap = ZDYap50
                                 ZDY_LZ()
-                                IM_ZDY50.Source = GetIcon(System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1)
-                                ZDYap50_2 = System.IO.Directory.GetCurrentDirectory & ZDY_ZDYZ1
+                                IM_ZDY50.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
+                                ZDYap50_2 = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1
                                 TB_ZL50.Text = ZDYap50_2
                                 If ZDYmz50 <> "" Then
                                     BT_Z50.Content = ZDYmz50

@@ -15,11 +15,10 @@ Partial Public Class UserControl1
 
         Dim Xdom1 As New XmlDocument
 
-        ' The path is relative, so it resolves against the process's current working directory,
-        ' not the assembly's folder. A different working directory reads and writes a different
-        ' file.
+        ' The path is taken from the executable's folder, so the same file is read and written
+        ' whatever directory the program is started from.
         Try
-            Xdom1.Load("自定义\ZDY.xml")
+            Xdom1.Load(AppDomain.CurrentDomain.BaseDirectory & "自定义\ZDY.xml")
         Catch ex As Exception
             ' A failed load leaves Xdom1 empty. The warning is shown only when Bo_ZDY is False;
             ' otherwise the failure is silent. Either way the root lookup below then finds nothing
@@ -1163,9 +1162,9 @@ Partial Public Class UserControl1
 
         ' The save runs once the root was found, even if some or all entries had no matching
         ' element. In that case the file is rewritten with its existing values. It uses the same
-        ' relative path as the load, so it depends on the same working directory.
+        ' path as the load.
         Try
-            Xdom1.Save("自定义\ZDY.xml")
+            Xdom1.Save(AppDomain.CurrentDomain.BaseDirectory & "自定义\ZDY.xml")
         Catch es As Exception
             ' Unlike the load warning, this message does not depend on Bo_ZDY and is shown on any
             ' save failure. The in-memory document is then discarded and the file keeps its

@@ -26,7 +26,7 @@ Public Class UserControl1
     Sub Sub3_Dydll(UCQ3 As String, Gr300 As Grid)
         Try
             Dim ax As Assembly, Type1 As Type
-            ax = Assembly.UnsafeLoadFrom(Directory.GetCurrentDirectory + "\Module\UC3" + UCQ3 + ".dll")
+            ax = Assembly.UnsafeLoadFrom(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) + "\Module\UC3" + UCQ3 + ".dll")
             Type1 = ax.GetType("UC3" + UCQ3 + ".UserControl1")
             Dim obj As Object = ax.CreateInstance(Type1.FullName)
             Gr300.Children.Add(obj)

@@ -20,7 +20,7 @@ Public Class UserControl1
     Sub Sub4_Dydll(UCQ4 As String, Gr400 As Grid)
         Try
             Dim ax As Assembly, Type1 As Type
-            ax = Assembly.UnsafeLoadFrom(Directory.GetCurrentDirectory + "\Module\UC4" + UCQ4 + ".dll")
+            ax = Assembly.UnsafeLoadFrom(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) + "\Module\UC4" + UCQ4 + ".dll")
             Type1 = ax.GetType("UC4" + UCQ4 + ".UserControl1")
             Dim obj As Object = ax.CreateInstance(Type1.FullName)
             Gr400.Children.Add(obj)
