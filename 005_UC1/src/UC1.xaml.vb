@@ -107,6 +107,7 @@ Public Class UserControl1
                 ' stays selected.
                 key = Registry.CurrentUser.OpenSubKey("Software\R\Rmd 3.0", True)
                 UCQ1 = key.GetValue("UCQ1")
+                key.Close()
                 Bo00 = True
                 ' Changing the selection raises SelectionChanged, which loads the saved tab. A
                 ' saved 0 changes nothing.

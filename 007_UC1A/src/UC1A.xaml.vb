@@ -160,6 +160,7 @@ Public Class UserControl1
             TB_jj_dj.Text = Regi2.GetValue("JJ_DJ")
             TB_jj_md.Text = Regi2.GetValue("JJ_MD")
             TB_jj_bz.Text = Regi2.GetValue("JJ_BZ")
+            Regi2.Close()
         Catch Err As Exception
         End Try
     End Sub

@@ -276,6 +276,7 @@ Partial Public Class MainWindow
             ' A missing key makes rkey Nothing and throws, so BoQD stays False and closing stores
             ' 1.
             UCQ0 = rkey.GetValue("UCQ0")
+            rkey.Close()
 
             TC0.SelectedIndex = UCQ0 - 1
             ' Set only after a successful restore, so a failed read never writes the stale UCQ0
