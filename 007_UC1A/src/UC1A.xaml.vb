@@ -12,7 +12,7 @@ Public Class UserControl1
     Dim Pi As Double = Math.PI
     Dim BO1A1_D2 As Boolean
 
-    Private Sub TB_jj_y_S_SelectionChanged(sender As Object, e As RoutedEventArgs) Handles TB_jj_y_S.SelectionChanged
+    Private Sub TB_jj_y_S_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_jj_y_S.TextChanged
         JJ_JS()
     End Sub
 
