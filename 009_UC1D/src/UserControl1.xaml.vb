@@ -29,11 +29,12 @@ Public Class UserControl1
     ''' </summary>
     Dim MS As DispatcherTimer = New DispatcherTimer()
     ''' <summary>
-    ''' Runs once per message, because the timer stops itself first. On the hardness tab the status
-    ''' line is left blank instead of showing the hint.
+    ''' Runs once per message, because the timer stops itself and drops this handler first. On the
+    ''' hardness tab the status line is left blank instead of showing the hint.
     ''' </summary>
     Public Sub dispatcherTimer_Tick1(sender As Object, e As EventArgs)
         MS.Stop()
+        RemoveHandler MS.Tick, AddressOf dispatcherTimer_Tick1
         ' Index 7 is the eighth tab, the hardness viewer. This has to change if tabs are added or
         ' reordered.
         If jjYY_Copy.SelectedIndex = 7 Then
@@ -48,13 +49,15 @@ Public Class UserControl1
     ''' </summary>
     Private Sub jjYY_Copy_SelectionChanged(sender As Object, e As SelectionChangedEventArgs) Handles jjYY_Copy.SelectionChanged
         If jjYY_Copy.SelectedIndex = 7 Then
-            ' The relative path "data\..." resolves against the process working directory, not the
-            ' assembly folder. A missing or unreadable file lands in the Catch.
+            ' The path "data\..." is taken from the executable's folder, not the working directory.
+            ' A missing or unreadable file lands in the Catch.
             Try
                 ' 打开本地XPS文档资料包 
-                Dim xpsDocReaderLocal As New System.Windows.Xps.Packaging.XpsDocument("data\硬度对照表.xps", IO.FileAccess.Read)
-                ' The document is reopened every time the hardness tab is selected.
-                DV_HS_YD.Document = xpsDocReaderLocal.GetFixedDocumentSequence()
+                ' The document is opened once, the first time the hardness tab shows it.
+                If DV_HS_YD.Document Is Nothing Then
+                    Dim xpsDocReaderLocal As New System.Windows.Xps.Packaging.XpsDocument(AppDomain.CurrentDomain.BaseDirectory & "data\硬度对照表.xps", IO.FileAccess.Read)
+                    DV_HS_YD.Document = xpsDocReaderLocal.GetFixedDocumentSequence()
+                End If
                 TBK1D_MS.Text = ""
             Catch ex As Exception
                 ' The error text stays for 6 seconds, then the timer tick clears it, because this
@@ -708,8 +711,8 @@ Public Class UserControl1
                 Me.TB_HS_JD_rad.Text = Me.TB_HS_JD_10D.Text * Pi / 180
             ElseIf HS_JD = 2 Then
                 ' All three boxes must hold numbers. An empty one throws on this comparison and
-                ' nothing updates. Minutes or seconds up to and including 60 pass the check.
-                If Me.TB_HS_JD_f.Text > 60 Or Me.TB_HS_JD_m.Text > 60 Then
+                ' nothing updates. Minutes or seconds of 60 or more are refused.
+                If Me.TB_HS_JD_f.Text >= 60 Or Me.TB_HS_JD_m.Text >= 60 Then
                     ' The warning stays for 6 seconds, then the timer restores the hint.
                     TBK1D_MS.Text = "分、秒 请输入小于60值！"
                     AddHandler (MS).Tick, AddressOf dispatcherTimer_Tick1
