@@ -595,8 +595,8 @@ Partial Public Class UserControl1
         If BoUCQ Then
             TB1H_DM.Foreground = New SolidColorBrush(Colors.Black)
             Bo_Ph = False
-            Su1()  '文本发生改变时，可以输入新的内容。
             TBK1H_MS.Text = ""
+            Su1()  '文本发生改变时，可以输入新的内容。
         End If
     End Sub
     '选择孔
