@@ -57,7 +57,8 @@ Public Class UserControl1
     Sub LLun()
         Dim dd As Double
         ' Empty or non-numeric text makes CDbl throw; the empty Catch leaves labels written
-        ' earlier in this pass updated and the rest stale.
+        ' earlier in this pass updated. The link counts and centre distances are emptied before
+        ' a0 is read, so an a0 that is not a number leaves them blank, not stale.
         Try
             '链轮几何参数计算
             If CB_LLun_p.Text = "05B" Then dd = 8 Else If CB_LLun_p.Text = "06B" Then dd = 9.525 Else If CB_LLun_p.Text = "08A" Or CB_LLun_p.Text = "08B" Or CB_LLun_p.Text = "081" Or CB_LLun_p.Text = "083" Or CB_LLun_p.Text = "084" Or CB_LLun_p.Text = "085" Then dd = 12.7 Else If CB_LLun_p.Text = "10A" Or CB_LLun_p.Text = "10B" Then dd = 15.875 Else If CB_LLun_p.Text = "12A" Or CB_LLun_p.Text = "12B" Then dd = 19.05 Else If CB_LLun_p.Text = "16A" Or CB_LLun_p.Text = "16B" Then dd = 25.4 Else If CB_LLun_p.Text = "20A" Or CB_LLun_p.Text = "20B" Then dd = 31.75 Else If CB_LLun_p.Text = "24A" Or CB_LLun_p.Text = "24B" Then dd = 38.1 Else If CB_LLun_p.Text = "28A" Or CB_LLun_p.Text = "28B" Then dd = 44.45 Else If CB_LLun_p.Text = "32A" Or CB_LLun_p.Text = "32B" Then dd = 50.8 Else If CB_LLun_p.Text = "36A" Then dd = 57.15 Else If CB_LLun_p.Text = "40A" Or CB_LLun_p.Text = "40B" Then dd = 63.5 Else If CB_LLun_p.Text = "48A" Or CB_LLun_p.Text = "48B" Then dd = 76.2 Else If CB_LLun_p.Text = "56B" Then dd = 88.9 Else If CB_LLun_p.Text = "64B" Then dd = 101.6 Else If CB_LLun_p.Text = "72B" Then dd = 114.3
@@ -81,6 +82,11 @@ Public Class UserControl1
             Dim d1, ac, a0b As Double
             Dim n1 As Double = CDbl(CB_LLun_Z1.Text)
             Dim n2 As Double = CDbl(CB_LLun_Z2.Text)
+            rB_LLun_Lp_.Content = ""
+            rB_LLun_Lp.Content = ""
+            LB_LLun_ac_.Content = ""
+            LB_LLun_ac.Content = ""
+            LB_LLun_a.Content = ""
             a0b = CDbl(TB_LLun_a0.Text) / dd
             ac = Math.Pow((CDbl(CB_LLun_Z2.Text) - CDbl(CB_LLun_Z1.Text)) / (2 * Math.PI), 2)
             ' Link count (z1+z2)/2 + 2a0/p + ((z2−z1)/2π)²/(a0/p); a0=1500, p=12.7, z1=z2=17 gives
