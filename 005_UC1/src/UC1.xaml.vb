@@ -17,7 +17,8 @@ Public Class UserControl1
     Dim Bo1, Bo2, Bo3, Bo4, Bo5, Bo6, Bo7, Bo8, Bo9, Bo10, Bo11, Bo12, Bo13, Bo14, Bo15, Bo00, BoZY As Boolean
     Dim Gr100, Gr100_ZY As Grid, UCQ1 As String, UCQ100 As Int16
     Private Sub TC1_SelectionChanged(sender As Object, e As SelectionChangedEventArgs) Handles TC1.SelectionChanged
-        ' Tab 0 is ignored until Loaded has run, because Loaded loads tab 0's two panes itself.
+        ' Tab 0 is ignored until Loaded has run, because Loaded loads tab 0's two panes through
+        ' this branch.
         If TC1.SelectedIndex = 0 Then
             If Bo00 = True Then
                 If Bo1 = False Then
@@ -99,11 +100,9 @@ Public Class UserControl1
         If Bo00 = False Then
             Try
                 Bo00 = True
-                Gr100 = Gr1A
-                Sub1_Dydll()
-                Gr100_ZY = Gr1A_ZY
-                Sub1_ZYdll()
-                Bo1 = True
+                ' Tab 0 loads its two panes through the same branch as a later selection, which
+                ' also sets Bo1.
+                TC1_SelectionChanged(TC1, Nothing)
                 UCQ1 = 0
                 Dim key As RegistryKey
                 ' If the key is absent, OpenSubKey returns Nothing and GetValue throws, so tab 0
