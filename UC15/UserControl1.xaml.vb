@@ -1,7 +1,34 @@
+Imports System
 Imports System.Windows
+Imports System.Windows.Automation
+Imports System.Windows.Controls
+Imports System.IO.Ports
+Imports System.Windows.Interop
+Imports System.Windows.Threading
+Imports System.Data.OleDb
+Imports System.Data.SqlClient
+Imports System.Math
+Imports System.Threading.Thread
+Imports WPFLocalizeExtension.Engine
+Imports WPFLocalizeExtension.Providers
+Imports System.Resources
+Imports Microsoft.Win32
+Imports S7.Net
+Imports S7.Net.Types
+Imports System.Windows.Markup
+Imports System.Windows.Media.Animation
+Imports UC15.SqlSugar
+Imports System.Drawing.Printing
+Imports HslCommunication.Profinet.Siemens
+Imports System.Windows.Threading.DispatcherTimer
+Imports System.Net.Mail
+Imports System.Security
+Imports System.Windows.Controls.Primitives
+Imports System.Windows.Media.Effects
 
 Partial Public Class UserControl1
     Inherits System.Windows.Controls.UserControl
+    Implements IComponentConnector
 
     '==============================================  自定义 	====================================================
 
@@ -241,5 +268,10 @@ Partial Public Class UserControl1
     ''' Bo_ZDY is a single flag for the whole control and starts False.
     ''' </summary>
     Dim Bo_ZDY As Boolean
+
+#Region "定义，电阻，电容，电感等"
+
+
+#End Region
 
 End Class
