@@ -77,7 +77,7 @@ Public Class UserControl1
     ''' again, but that re-entry recomputes from the same driver box, so the values it writes do not
     ''' change.
     ''' </summary>
-    Private Sub TB_HS_CD_mTB_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_mm.TextChanged
+    Private Sub TB_HS_CD_mm_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_mm.TextChanged
         TB_HS_CD()
     End Sub
 
@@ -85,7 +85,7 @@ Public Class UserControl1
     ''' Focus picks the driver: HS_CD is set to this box's code, this box turns white and the
     ''' derived boxes turn yellow. The code must match the branch in TB_HS_CD.
     ''' </summary>
-    Private Sub TB_HS_CD_mTB_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_mm.GotFocus
+    Private Sub TB_HS_CD_mm_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_mm.GotFocus
         HS_CD = 1
         Me.TB_HS_CD_mm.Background = Brushes.White
         Me.TB_HS_CD_cm.Background = Brushes.Yellow
@@ -96,7 +96,7 @@ Public Class UserControl1
         Me.TB_HS_CD_km.Background = Brushes.Yellow
     End Sub
 
-    Private Sub TB_HS_CD_cTB_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_cm.GotFocus
+    Private Sub TB_HS_CD_cm_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_cm.GotFocus
         HS_CD = 2
         Me.TB_HS_CD_mm.Background = Brushes.Yellow
         Me.TB_HS_CD_cm.Background = Brushes.White
@@ -107,7 +107,7 @@ Public Class UserControl1
         Me.TB_HS_CD_km.Background = Brushes.Yellow
     End Sub
 
-    Private Sub TB_HS_CD_dTB_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_dm.GotFocus
+    Private Sub TB_HS_CD_dm_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_dm.GotFocus
         HS_CD = 3
         Me.TB_HS_CD_mm.Background = Brushes.Yellow
         Me.TB_HS_CD_cm.Background = Brushes.Yellow
@@ -118,7 +118,7 @@ Public Class UserControl1
         Me.TB_HS_CD_km.Background = Brushes.Yellow
     End Sub
 
-    Private Sub TB_HS_CD_TB_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_m.GotFocus
+    Private Sub TB_HS_CD_m_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_m.GotFocus
         HS_CD = 4
         Me.TB_HS_CD_mm.Background = Brushes.Yellow
         Me.TB_HS_CD_cm.Background = Brushes.Yellow
@@ -129,7 +129,7 @@ Public Class UserControl1
         Me.TB_HS_CD_km.Background = Brushes.Yellow
     End Sub
 
-    Private Sub TB_HS_CD_uTB_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_um.GotFocus
+    Private Sub TB_HS_CD_um_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_um.GotFocus
         HS_CD = 5
         Me.TB_HS_CD_mm.Background = Brushes.Yellow
         Me.TB_HS_CD_cm.Background = Brushes.Yellow
@@ -151,7 +151,7 @@ Public Class UserControl1
         Me.TB_HS_CD_km.Background = Brushes.Yellow
     End Sub
 
-    Private Sub TB_HS_CD_kTB_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_km.GotFocus
+    Private Sub TB_HS_CD_km_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_CD_km.GotFocus
         HS_CD = 7
         Me.TB_HS_CD_mm.Background = Brushes.Yellow
         Me.TB_HS_CD_cm.Background = Brushes.Yellow
@@ -162,19 +162,19 @@ Public Class UserControl1
         Me.TB_HS_CD_km.Background = Brushes.White
     End Sub
 
-    Private Sub TB_HS_CD_cTB_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_cm.TextChanged
+    Private Sub TB_HS_CD_cm_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_cm.TextChanged
         TB_HS_CD()
     End Sub
 
-    Private Sub TB_HS_CD_dTB_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_dm.TextChanged
+    Private Sub TB_HS_CD_dm_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_dm.TextChanged
         TB_HS_CD()
     End Sub
 
-    Private Sub TB_HS_CD_TB_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_m.TextChanged
+    Private Sub TB_HS_CD_m_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_m.TextChanged
         TB_HS_CD()
     End Sub
 
-    Private Sub TB_HS_CD_uTB_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_um.TextChanged
+    Private Sub TB_HS_CD_um_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_um.TextChanged
         TB_HS_CD()
     End Sub
 
@@ -182,7 +182,7 @@ Public Class UserControl1
         TB_HS_CD()
     End Sub
 
-    Private Sub TB_HS_CD_kTB_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_km.TextChanged
+    Private Sub TB_HS_CD_km_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_CD_km.TextChanged
         TB_HS_CD()
     End Sub
 
@@ -326,7 +326,7 @@ Public Class UserControl1
         Me.TB_HS_YL_kgfcm2.Background = Brushes.Yellow
     End Sub
 
-    Private Sub TB_HS_YL_atTB_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_YL_atm.GotFocus
+    Private Sub TB_HS_YL_atm_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_YL_atm.GotFocus
         HS_YL = 4
         Me.TB_HS_YL_MPa.Background = Brushes.Yellow
         Me.TB_HS_YL_KPa.Background = Brushes.Yellow
@@ -356,7 +356,7 @@ Public Class UserControl1
         TB_HS_YL()
     End Sub
 
-    Private Sub TB_HS_YL_atTB_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_YL_atm.TextChanged
+    Private Sub TB_HS_YL_atm_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_YL_atm.TextChanged
         TB_HS_YL()
     End Sub
 
@@ -380,7 +380,7 @@ Public Class UserControl1
 
     End Sub
 
-    Private Sub TB_HS_L_ft_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_L_tf.GotFocus
+    Private Sub TB_HS_L_tf_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_L_tf.GotFocus
         HS_L = 3
         Me.TB_HS_L_N.Background = Brushes.Yellow
         Me.TB_HS_L_kgf.Background = Brushes.Yellow
@@ -396,7 +396,7 @@ Public Class UserControl1
         TB_HS_L()
     End Sub
 
-    Private Sub TB_HS_L_ft_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_L_tf.TextChanged
+    Private Sub TB_HS_L_tf_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_L_tf.TextChanged
         TB_HS_L()
     End Sub
 
@@ -431,7 +431,7 @@ Public Class UserControl1
         Me.TB_HS_JD_rad.Background = Brushes.Yellow
     End Sub
 
-    Private Sub TB_HS_JD_TB_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_JD_m.GotFocus
+    Private Sub TB_HS_JD_m_GotFocus(sender As Object, e As RoutedEventArgs) Handles TB_HS_JD_m.GotFocus
         HS_JD = 2
         Me.TB_HS_JD_10D.Background = Brushes.Yellow
         Me.TB_HS_JD_d.Background = Brushes.White
@@ -461,7 +461,7 @@ Public Class UserControl1
         TB_HS_JD()
     End Sub
 
-    Private Sub TB_HS_JD_TB_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_JD_m.TextChanged
+    Private Sub TB_HS_JD_m_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_HS_JD_m.TextChanged
         TB_HS_JD()
     End Sub
 
