@@ -63,7 +63,7 @@ Public Class UserControl1
                 ' The error text stays for 6 seconds, then the timer tick clears it, because this
                 ' tab is still selected.
                 TBK1D_MS.Text = "打开错误!"
-                AddHandler (MS).Tick, AddressOf dispatcherTimer_Tick1
+                AddHandler MS.Tick, AddressOf dispatcherTimer_Tick1
                 MS.Interval = New TimeSpan(0, 0, 6)
                 MS.Start()
             End Try
@@ -715,7 +715,7 @@ Public Class UserControl1
                 If Me.TB_HS_JD_f.Text >= 60 Or Me.TB_HS_JD_m.Text >= 60 Then
                     ' The warning stays for 6 seconds, then the timer restores the hint.
                     TBK1D_MS.Text = "分、秒 请输入小于60值！"
-                    AddHandler (MS).Tick, AddressOf dispatcherTimer_Tick1
+                    AddHandler MS.Tick, AddressOf dispatcherTimer_Tick1
                     MS.Interval = New TimeSpan(0, 0, 6)
                     MS.Start()
                 Else
