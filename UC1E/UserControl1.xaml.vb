@@ -12,7 +12,7 @@ Public Class UserControl1
         GC_TS()
     End Sub
 
-    Private Sub TB_GC_TS_mTextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_GC_TS_mm.TextChanged
+    Private Sub TB_GC_TS_mm_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_GC_TS_mm.TextChanged
         GC_TS()
     End Sub
 
