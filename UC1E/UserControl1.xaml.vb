@@ -1,7 +1,7 @@
 Imports System.Windows
 Imports System.Windows.Controls
 Public Class UserControl1
-    Public Pi As Double = 3.141592653589793
+    Public Pi As Double = Math.PI
     Dim Bo1 As Boolean
 
     Private Sub TB_GC_TS_R_TextChanged(sender As Object, e As TextChangedEventArgs) Handles TB_GC_TS_r.TextChanged
