@@ -79,16 +79,14 @@ Public Class UserControl1
 
             ElseIf CHB_GC_TS_jsj.IsChecked = False Then
 
-                Dim m_rr3 As String
-                m_rr3 = m_rr1
-                LB_GC_TS_Drmin.Content = "电机转速 = " + m_rr3 + " r/min"
+                LB_GC_TS_Drmin.Content = "电机转速 = " + m_rr1 + " r/min"
 
                 Dim m_nm3 As String
                 m_nm3 = Format(m_nm1 / TB_GC_TS_100.Text, "#.###")
                 LB_GC_TS_Dnm.Content = "电机扭矩 = " + m_nm3 + " n.m"
 
                 Dim m_kw3 As String
-                m_kw3 = Format(m_nm3 * m_rr3 / 9550, "0.###")
+                m_kw3 = Format(m_nm3 * m_rr1 / 9550, "0.###")
                 LB_GC_TS_Dkw.Content = "电机功率 = " + m_kw3 + " kw"
 
             End If
