@@ -85,25 +85,25 @@ Public Class UserControl1
         ' TBX1A2_CD holds which box last had focus: 1 means area is the input, 2 means diameter.
         ' Any other value leaves volume and price unchanged.
         If TBX1A2_CD = 1 Then
-            jj_tz_GC = Val((jj_y_S * jj_y_L / 1000))
-            jj_jg_GC = Val((jj_y_S * jj_y_L * jj_MD * jj_DJ / 1000 ^ 2 * jj_BZ))
+            jj_tz_GC = jj_y_S * jj_y_L / 1000
+            jj_jg_GC = jj_y_S * jj_y_L * jj_MD * jj_DJ / 1000 ^ 2 * jj_BZ
             ' Writing the diameter fires its TextChanged and recalculates once more. That pass
             ' still reads S and writes the same text, so no further event follows.
             TB_jj_y_d.Text = FormatNumber(Math.Sqrt(jj_y_S / Pi) * 2, 4, TriState.True)
         ElseIf TBX1A2_CD = 2 Then
             ' A hollow bar is the ring between outer and inner diameter; d2 is 0 for a solid bar.
             jj_tz_GC = jj_y_L * (Pi * ((jj_y_D / 2) ^ 2 - (JG_YG_d2 / 2) ^ 2)) / 1000
-            jj_jg_GC = Val((jj_tz_GC * jj_MD * jj_DJ / 1000 * jj_BZ))
+            jj_jg_GC = jj_tz_GC * jj_MD * jj_DJ / 1000 * jj_BZ
             ' S shows the full circle of the outer diameter; the bore is not subtracted.
             TB_jj_y_S.Text = FormatNumber(Pi * (jj_y_D / 2) ^ 2, 4, TriState.True)
         End If
-        jj_zl_GC = Val((jj_tz_GC * jj_MD / 1000))
+        jj_zl_GC = jj_tz_GC * jj_MD / 1000
         Call gc()
     End Sub
     Public Sub M_jj_f()
-        jj_jg_GC = Val(jj_f_L * jj_f_W * jj_f_H * jj_MD * jj_DJ * jj_BZ / (1000 ^ 2))
-        jj_tz_GC = Val(jj_f_L * jj_f_W * jj_f_H / 1000)
-        jj_zl_GC = Val(jj_tz_GC * jj_MD / 1000)
+        jj_jg_GC = jj_f_L * jj_f_W * jj_f_H * jj_MD * jj_DJ * jj_BZ / (1000 ^ 2)
+        jj_tz_GC = jj_f_L * jj_f_W * jj_f_H / 1000
+        jj_zl_GC = jj_tz_GC * jj_MD / 1000
         Call gc()
     End Sub
 
