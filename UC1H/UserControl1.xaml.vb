@@ -1038,8 +1038,6 @@ Partial Public Class UserControl1
         ' into the 10000 marker.
         Dim ShoCt0 As Int16 = 0
         Dim ShoCt1 As Int16 = 3
-        Dim ShoCt2 As Int16 = 0
-        Dim ShoCt3 As Int16 = 3
 
         Dim Si_K0, Si_K1 As Single
         TB1H_DM.Foreground = New SolidColorBrush(Colors.Black)
@@ -1091,8 +1089,6 @@ Partial Public Class UserControl1
         ' grade 7 gives "DELTA7". SiDELTA becomes 10000 when the column is not found.
         Dim ShoCt0 As Int16 = 0
         Dim ShoCt1 As Int16 = 0
-        Dim ShoCt2 As Int16 = 0
-        Dim ShoCt3 As Int16 = 3
         Dim Si_K0, Si_K1 As Single
         For ShoCt0a As Integer = 0 To 40
             Si_K0 = CSng(XMl_RootNode_K1.ChildNodes(ShoCt0).ChildNodes(1).InnerText)
@@ -1136,8 +1132,6 @@ Partial Public Class UserControl1
         ' SiZes_ei1 with 10000 marking a miss.
         Dim ShoCt0 As Int16 = 0
         Dim ShoCt1 As Int16 = 3
-        Dim ShoCt2 As Int16 = 0
-        Dim ShoCt3 As Int16 = 3
         Dim Si_Z0, Si_Z1 As Single
         SiZes_ei1 = 0
         For ShoCt0a As Integer = 0 To 40
