@@ -11,8 +11,6 @@ Partial Public Class UserControl1
     ''' is added.
     ''' </summary>
     Public Sub ZDY_G()
-        Dim F1 As New OpenFileDialog
-
         Dim Xdom1 As New XmlDocument
 
         ' The path is taken from the executable's folder, so the same file is read and written
