@@ -546,8 +546,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap2
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap2
                                 ZDY_LZ()
                                 IM_ZDY2.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -810,8 +810,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap6
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap6
                                 ZDY_LZ()
                                 IM_ZDY6.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -1074,8 +1074,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap10
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap10
                                 ZDY_LZ()
                                 IM_ZDY10.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -1338,8 +1338,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap14
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap14
                                 ZDY_LZ()
                                 IM_ZDY14.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -1602,8 +1602,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap18
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap18
                                 ZDY_LZ()
                                 IM_ZDY18.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -1866,8 +1866,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap22
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap22
                                 ZDY_LZ()
                                 IM_ZDY22.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -2130,8 +2130,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap26
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap26
                                 ZDY_LZ()
                                 IM_ZDY26.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -2394,8 +2394,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap30
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap30
                                 ZDY_LZ()
                                 IM_ZDY30.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -2658,8 +2658,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap34
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap34
                                 ZDY_LZ()
                                 IM_ZDY34.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -2922,8 +2922,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap38
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap38
                                 ZDY_LZ()
                                 IM_ZDY38.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -3186,8 +3186,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap42
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap42
                                 ZDY_LZ()
                                 IM_ZDY42.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -3450,8 +3450,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap46
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap46
                                 ZDY_LZ()
                                 IM_ZDY46.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
@@ -3716,8 +3716,8 @@ Partial Public Class UserControl1
                         Catch ex As Exception
                             Try
                                 ' ZDY_ZDYap is shared by every slot, so it must be set to ZDYap50
-                                ' here, before ZDY_LZ. The result is joined to the working
-                                ' directory with no separator added.
+                                ' here, before ZDY_LZ. The result is joined to the executable's
+                                ' folder with no separator added.
                                 ZDY_ZDYap = ZDYap50
                                 ZDY_LZ()
                                 IM_ZDY50.Source = GetIcon(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c) & ZDY_ZDYZ1)
